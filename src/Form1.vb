@@ -39,8 +39,8 @@ Public Class Form1
         ' stored and the list is not restored next run.
         If CheckBox_roundsmap.Checked Then 'checkedにチェックが入ってたら
             For Each map In Me.ListBox_sv_maprotation.Items 'ListBox_sv_maprotationのデータをmaplistに
-                ' Every map is followed by one space, e.g. "dm1 dm2 ". Load splits on single
-                ' spaces, so map names must not contain spaces.
+                ' Every map is followed by one space, e.g. "dm1 dm2 ". Load splits on spaces and
+                ' skips the empty names, so map names must not contain spaces.
                 maps = maps & map & " "
             Next map
         End If
@@ -143,7 +143,7 @@ Public Class Form1
             CheckBox_roundsmap.Checked = CheckedRoundsPM
             If CheckBox_roundsmap.Checked = True Then
                 ret = GetPrivateProfileString("srvCfgMap", "sv_maprotation", "", sb, sb.Capacity, iniFileName)
-                For Each map In Split(sb.ToString, " ")
+                For Each map In sb.ToString.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
                     Me.ListBox_sv_maprotation.Items.Add(map)
                 Next
             End If
