@@ -60,25 +60,30 @@ Public Class LauncherTests
         Assert.Equal(New Drawing.Size(16, 16), icon)
     End Sub
 
+    ''' <summary>Sets every field of the three tabs, per-round switching on with a rotation.</summary>
+    Private Shared Sub FillSettings(form As Form1)
+        form.TextBox_sv_name.Text = "テスト server"
+        form.TextBox_sv_port.Text = "8305"
+        form.TextBox_password.Text = "pass"
+        form.TextBox_rcon_password.Text = "rcon"
+        form.NUD_sv_max_clients.Value = 8
+        form.CheckBox_sv_register.Checked = False
+        form.RadioButton_CTF.Checked = True
+        form.NUD_sv_scorelimit.Value = 500
+        form.NUD_sv_timelimit.Value = 15
+        form.ComboBox_sv_map.Text = "dm2"
+        form.CheckBox_roundsmap.Checked = True
+        form.NUD_sv_rounds_per_map.Value = 2
+        form.ListBox_sv_maprotation.Items.AddRange({"dm1", "ctf1"})
+    End Sub
+
     <Fact>
     Public Sub SettingsAreKeptBetweenRuns()
         Using answers As New Answers()
             answers.Answer("初期設定").Answer("エラー")
             Dim first As New Form1()
             first.Show()
-            first.TextBox_sv_name.Text = "テスト server"
-            first.TextBox_sv_port.Text = "8305"
-            first.TextBox_password.Text = "pass"
-            first.TextBox_rcon_password.Text = "rcon"
-            first.NUD_sv_max_clients.Value = 8
-            first.CheckBox_sv_register.Checked = False
-            first.RadioButton_CTF.Checked = True
-            first.NUD_sv_scorelimit.Value = 500
-            first.NUD_sv_timelimit.Value = 15
-            first.ComboBox_sv_map.Text = "ctf2"
-            first.CheckBox_roundsmap.Checked = True
-            first.NUD_sv_rounds_per_map.Value = 3
-            first.ListBox_sv_maprotation.Items.AddRange({"dm1", "ctf2", "dm2"})
+            FillSettings(first)
             first.Close()
             answers.Seen.Clear()
 
@@ -95,10 +100,10 @@ Public Class LauncherTests
             Assert.True(second.RadioButton_CTF.Checked)
             Assert.Equal(500D, second.NUD_sv_scorelimit.Value)
             Assert.Equal(15D, second.NUD_sv_timelimit.Value)
-            Assert.Equal("ctf2", second.ComboBox_sv_map.Text)
+            Assert.Equal("dm2", second.ComboBox_sv_map.Text)
             Assert.True(second.CheckBox_roundsmap.Checked)
-            Assert.Equal(3D, second.NUD_sv_rounds_per_map.Value)
-            Assert.Equal({"dm1", "ctf2", "dm2"}, second.ListBox_sv_maprotation.Items.Cast(Of String).ToArray())
+            Assert.Equal(2D, second.NUD_sv_rounds_per_map.Value)
+            Assert.Equal({"dm1", "ctf1"}, second.ListBox_sv_maprotation.Items.Cast(Of String).ToArray())
             second.Close()
         End Using
     End Sub
@@ -227,19 +232,8 @@ Public Class LauncherTests
             ' Started, as the README starts it, from the program's folder.
             Environment.CurrentDirectory = Application.StartupPath
             Try
-                form.TextBox_sv_name.Text = "テスト server"
-                form.TextBox_sv_port.Text = "8305"
-                form.TextBox_password.Text = "pass"
-                form.TextBox_rcon_password.Text = "rcon"
-                form.NUD_sv_max_clients.Value = 8
-                form.CheckBox_sv_register.Checked = False
+                FillSettings(form)
                 form.RadioButton_TDM.Checked = True
-                form.NUD_sv_scorelimit.Value = 500
-                form.NUD_sv_timelimit.Value = 15
-                form.ComboBox_sv_map.Text = "dm2"
-                form.CheckBox_roundsmap.Checked = True
-                form.NUD_sv_rounds_per_map.Value = 2
-                form.ListBox_sv_maprotation.Items.AddRange({"dm1", "ctf1"})
                 Dim settings = {"sv_name ""テスト server""", "sv_port 8305", "password pass", "sv_rcon_password rcon",
                     "sv_max_clients 8", "sv_register 0", "", "sv_gametype tdm", "sv_scorelimit 500", "sv_timelimit 15", "", "sv_map dm2"}
                 Dim rotation = {"sv_maprotation ""dm1 ctf1 """, "sv_rounds_per_map 2"}
