@@ -110,10 +110,6 @@ int GetPrivateProfileString(const char *section, const char *key, const char *fa
     struct spot s;
     const char *value = fallback ? fallback : "";
     size_t length = strlen(value);
-    if (size <= 0) {
-        free(text);
-        return 0;
-    }
     if (text && find(text, section, key, &s)) {
         value = s.value;
         length = s.length;
@@ -142,7 +138,7 @@ int WritePrivateProfileString(const char *section, const char *key, const char *
 {
     char *text = load(file);
     struct spot s;
-    const char *at;
+    const char *cut, *rest;
     FILE *f;
     if (!text)
         text = strdup("");
@@ -152,17 +148,17 @@ int WritePrivateProfileString(const char *section, const char *key, const char *
         return 0;
     }
     if (find(text, section, key, &s)) {
-        fwrite(text, 1, s.line - text, f);
-        fprintf(f, "%s=%s\n%s", key, value, s.next);
+        cut = s.line;
+        rest = s.next;
     } else {
-        at = s.insert ? s.insert : text + strlen(text);
-        fwrite(text, 1, at - text, f);
-        if (at > text && at[-1] != '\n')
-            fputc('\n', f);
-        if (!s.insert)
-            fprintf(f, "[%s]\n", section);
-        fprintf(f, "%s=%s\n%s", key, value, at);
+        cut = rest = s.insert ? s.insert : text + strlen(text);
     }
+    fwrite(text, 1, cut - text, f);
+    if (cut > text && cut[-1] != '\n')
+        fputc('\n', f);
+    if (!s.line && !s.insert)
+        fprintf(f, "[%s]\n", section);
+    fprintf(f, "%s=%s\n%s", key, value, rest);
     fclose(f);
     free(text);
     return 1;
