@@ -8,6 +8,7 @@ Public Class LauncherTests
     Implements IDisposable
 
     Private ReadOnly configIni As String = Path.Combine(Application.StartupPath, "config.ini")
+    Private Shared ReadOnly serverLog As String = Path.Combine(Application.StartupPath, "server.log")
     Private Shared ReadOnly gameFolder As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "game"))
     Private Const notFound As String = "エラー teeworlds_srv.exeが見つかりません。"
 
@@ -213,14 +214,13 @@ Public Class LauncherTests
 
     ''' <summary>Presses サーバー起動 and returns the log of the server it starts.</summary>
     Private Shared Function StartServer(form As Form1) As String()
-        Dim log = Path.Combine(Application.StartupPath, "server.log")
-        File.Delete(log)
+        File.Delete(serverLog)
         form.Button_save.PerformClick()
         Dim waited = Stopwatch.StartNew()
-        While Not (File.Exists(log) AndAlso New FileInfo(log).Length > 0) AndAlso waited.Elapsed.TotalSeconds < 20
+        While Not (File.Exists(serverLog) AndAlso New FileInfo(serverLog).Length > 0) AndAlso waited.Elapsed.TotalSeconds < 20
             Threading.Thread.Sleep(50)
         End While
-        Return File.ReadAllLines(log)
+        Return File.ReadAllLines(serverLog)
     End Function
 
     <Fact>
@@ -255,7 +255,7 @@ Public Class LauncherTests
             Finally
                 Environment.CurrentDirectory = workingFolder
                 File.Delete(autoexec)
-                File.Delete(Path.Combine(Application.StartupPath, "server.log"))
+                File.Delete(serverLog)
             End Try
         End Using
     End Sub
