@@ -15,22 +15,25 @@ Public Class Dialog_FirstRun
             form1Instance.TextBoxTeeFolder.Text = TeeFolder
             form1Instance.ComboBox_sv_map.Items.Clear()
             form1Instance.ComboBoxMapselect.Items.Clear()
-            ' Only top-level .map files are listed, and a missing data\maps folder throws. If no
-            ' maps are found, the dialog stays open.
-            For Each foundFile As String In My.Computer.FileSystem.GetFiles _
+            ' Only top-level .map files are listed, and a folder without data\maps holds none. If
+            ' no maps are found, the dialog stays open.
+            If My.Computer.FileSystem.DirectoryExists(TeeFolder & "\data\maps\") Then
+                For Each foundFile As String In My.Computer.FileSystem.GetFiles _
 (TeeFolder & "\data\maps\", FileIO.SearchOption.SearchTopLevelOnly, "*.map")
-                form1Instance.ComboBox_sv_map.Items.Add(Path.GetFileNameWithoutExtension(foundFile))
-                form1Instance.ComboBoxMapselect.Items.Add(Path.GetFileNameWithoutExtension(foundFile))
-                Me.DialogResult = DialogResult.OK
-                Me.Close()
-            Next
+                    form1Instance.ComboBox_sv_map.Items.Add(Path.GetFileNameWithoutExtension(foundFile))
+                    form1Instance.ComboBoxMapselect.Items.Add(Path.GetFileNameWithoutExtension(foundFile))
+                    Me.DialogResult = DialogResult.OK
+                    Me.Close()
+                Next
+            End If
         Else
             MsgBox("teeworlds_srv.exeが見つかりません。", , "エラー")
         End If
     End Sub
 
     Private Sub FirstFSButtom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FirstFSButtom.Click
-        FBD_FirstRun.ShowDialog()
-        TextBox_FirstRun.Text = FBD_FirstRun.SelectedPath
+        If FBD_FirstRun.ShowDialog() = DialogResult.OK Then
+            TextBox_FirstRun.Text = FBD_FirstRun.SelectedPath
+        End If
     End Sub
 End Class

@@ -91,7 +91,7 @@ Public Class Form1
             'データ読み込み準備
             Dim sb As New System.Text.StringBuilder 'iniファイル操作用
             ' The capacity is passed as nSize, so a longer value is cut to 255 characters plus the
-            ' terminator.
+            ' terminator. The rotation is read with a larger one.
             sb.Capacity = 256                       'iniファイル操作用
 
             '数値データの読み込み
@@ -142,6 +142,7 @@ Public Class Form1
             CheckedRoundsPM = sb.ToString
             CheckBox_roundsmap.Checked = CheckedRoundsPM
             If CheckBox_roundsmap.Checked = True Then
+                sb.Capacity = 32767 ' a rotation of many maps is longer than 255 characters
                 ret = GetPrivateProfileString("srvCfgMap", "sv_maprotation", "", sb, sb.Capacity, iniFileName)
                 For Each map In sb.ToString.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
                     Me.ListBox_sv_maprotation.Items.Add(map)
@@ -171,12 +172,14 @@ Public Class Form1
             If System.IO.File.Exists(TextBoxTeeFolder.Text & "\teeworlds_srv.exe") Then
                 ComboBox_sv_map.Items.Clear()
                 ComboBoxMapselect.Items.Clear()
-                For Each foundFile As String In My.Computer.FileSystem.GetFiles(
-                    TextBoxTeeFolder.Text & "\data\maps\", Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "*.map")
-                    ' Both combo boxes get the same names, without the .map extension.
-                    ComboBox_sv_map.Items.Add(System.IO.Path.GetFileNameWithoutExtension(foundFile))
-                    ComboBoxMapselect.Items.Add(System.IO.Path.GetFileNameWithoutExtension(foundFile))
-                Next
+                If My.Computer.FileSystem.DirectoryExists(TextBoxTeeFolder.Text & "\data\maps\") Then
+                    For Each foundFile As String In My.Computer.FileSystem.GetFiles(
+                        TextBoxTeeFolder.Text & "\data\maps\", Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "*.map")
+                        ' Both combo boxes get the same names, without the .map extension.
+                        ComboBox_sv_map.Items.Add(System.IO.Path.GetFileNameWithoutExtension(foundFile))
+                        ComboBoxMapselect.Items.Add(System.IO.Path.GetFileNameWithoutExtension(foundFile))
+                    Next
+                End If
             Else
                 MsgBox("teeworlds_srv.exeが見つかりません。", 0 + MsgBoxStyle.OkOnly, "エラー")
 
@@ -202,11 +205,13 @@ Public Class Form1
         If System.IO.File.Exists(TextBoxTeeFolder.Text & "\teeworlds_srv.exe") Then
             ComboBox_sv_map.Items.Clear()
             ComboBoxMapselect.Items.Clear()
-            For Each foundFile As String In My.Computer.FileSystem.GetFiles(
-                TextBoxTeeFolder.Text & "\data\maps\", Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "*.map")
-                ComboBox_sv_map.Items.Add(System.IO.Path.GetFileNameWithoutExtension(foundFile))
-                ComboBoxMapselect.Items.Add(System.IO.Path.GetFileNameWithoutExtension(foundFile))
-            Next
+            If My.Computer.FileSystem.DirectoryExists(TextBoxTeeFolder.Text & "\data\maps\") Then
+                For Each foundFile As String In My.Computer.FileSystem.GetFiles(
+                    TextBoxTeeFolder.Text & "\data\maps\", Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "*.map")
+                    ComboBox_sv_map.Items.Add(System.IO.Path.GetFileNameWithoutExtension(foundFile))
+                    ComboBoxMapselect.Items.Add(System.IO.Path.GetFileNameWithoutExtension(foundFile))
+                Next
+            End If
         Else
             MsgBox("teeworlds_srv.exeが見つかりません。", 0 + MsgBoxStyle.OkOnly, "エラー")
 
@@ -301,6 +306,8 @@ Public Class Form1
             lb.Items.Insert(selectedIndex_new, selectedItem_old)
             '移動先の要素を選択状態にする
             lb.SelectedIndex = selectedIndex_new
+            ' 削除 removes the moved row from its new place.
+            maprotationSelectNo = selectedIndex_new
         End If
     End Sub
 

@@ -29,8 +29,18 @@ Friend Class Answers
                 ' Mono's message box keeps its text in this field.
                 Dim text = shown.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(shown)
                 Seen.Add(shown.Text & " " & If(text, shown.Owner?.GetType().Name))
-                ' Posted, so that a window the answer opens is answered by a later tick.
-                shown.BeginInvoke(byTitle(shown.Text), shown)
+                ' Posted, so that a window the answer opens is answered by a later tick. A fault
+                ' in the answer is noted and its window closed, so that the job runs to its end.
+                Dim reply = byTitle(shown.Text)
+                shown.BeginInvoke(New MethodInvoker(
+                    Sub()
+                        Try
+                            reply(shown)
+                        Catch fault As Exception
+                            Seen.Add(fault.GetType().Name)
+                            shown.Close()
+                        End Try
+                    End Sub))
             End If
         Next
     End Sub

@@ -128,13 +128,16 @@ Public Class LauncherTests
     <Fact>
     Public Sub FirstRunSetupFillsTheMapListsFromTheChosenFolderOnly()
         Dim outcomes As New List(Of String), result As DialogResult
+        ' The server alone, without data\maps.
+        Dim serverOnly = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "launcher-tests-server")).FullName
+        File.Copy(Path.Combine(gameFolder, "teeworlds_srv.exe"), Path.Combine(serverOnly, "teeworlds_srv.exe"), True)
         Using answers As New Answers()
             answers.Answer("エラー").Answer("Browse For Folder",
                 Sub(browser) browser.Controls.OfType(Of Button).First(Function(button) button.Text = "OK").PerformClick())
             answers.Answer("初期設定",
                 Sub(shown)
                     Dim dialog = DirectCast(shown, Dialog_FirstRun)
-                    For Each folder In {Path.Combine(gameFolder, "data"), ""}
+                    For Each folder In {Path.Combine(gameFolder, "data"), "", serverOnly}
                         dialog.TextBox_FirstRun.Text = folder
                         dialog.FirstOKButton.PerformClick()
                         outcomes.Add(dialog.Visible & " " & Maps(DirectCast(dialog.Owner, Form1)))
@@ -147,11 +150,12 @@ Public Class LauncherTests
             Dim form As New Form1()
             form.Show()
             Assert.Equal({"初期設定 Form1", notFound, notFound, "Browse For Folder "}, answers.Seen.ToArray())
-            Assert.Equal({"True  / ", "True  / "}, outcomes.ToArray())
+            Assert.Equal({"True  / ", "True  / ", "True  / "}, outcomes.ToArray())
             Assert.Equal(DialogResult.OK, result)
             Assert.Equal("ctf1,dm1,dm2 / ctf1,dm1,dm2", Maps(form))
             form.Close()
         End Using
+        Directory.Delete(serverOnly, True)
     End Sub
 
     <Fact>
@@ -170,7 +174,19 @@ Public Class LauncherTests
                 form.Tabs.SelectedTab = form.TabMap
                 form.ButtonAdditems.PerformClick()
                 Assert.Equal("ctf1,ctf2,dm1,dm2 / ctf1,ctf2,dm1,dm2", Maps(form))
+                ' A folder that holds the server without data\maps lists no maps.
+                Directory.Delete(Path.Combine(folder, "data", "maps"), True)
+                form.ButtonAdditems.PerformClick()
+                Assert.Equal(" / ", Maps(form))
                 form.Close()
+                Dim listed As String = Nothing
+                answers.Answer("Teeworlds Server Launcher",
+                    Sub(main)
+                        listed = Maps(DirectCast(main, Form1))
+                        main.Close()
+                    End Sub)
+                Call New Global.WindowsApplication1.My.MyApplication().Run(New String() {})
+                Assert.Equal(" / ", listed)
             End Using
         Finally
             Directory.Delete(folder, True)
@@ -202,10 +218,15 @@ Public Class LauncherTests
             Mouse(list, "OnMouseUp", 1)
             form.ButtonMapdel.PerformClick()
             Assert.Equal({"dm1", "dm2", "ctf1"}, list.Items.Cast(Of String).ToArray())
+            ' The press on 削除 took the focus; the next one on the list gives it back.
+            form.ButtonMapdel.Focus()
+            list.Focus()
             Mouse(list, "OnMouseDown", 0)
             Mouse(list, "OnMouseMove", 1)
             Mouse(list, "OnMouseUp", 1)
             Assert.Equal({"dm2", "dm1", "ctf1"}, list.Items.Cast(Of String).ToArray())
+            form.ButtonMapdel.PerformClick()
+            Assert.Equal({"dm2", "ctf1"}, list.Items.Cast(Of String).ToArray())
             form.CheckBox_roundsmap.Checked = False
             Assert.All(rotationControls, Sub(control) Assert.False(control.Enabled))
             form.Close()
