@@ -181,7 +181,7 @@ Public Class Form1
                     Next
                 End If
             Else
-                MsgBox("teeworlds_srv.exeが見つかりません。", 0 + MsgBoxStyle.OkOnly, "エラー")
+                MsgBox("teeworlds_srv.exeが見つかりません。", MsgBoxStyle.OkOnly, "エラー")
 
                 Dim frm As New Dialog_FirstRun
 
@@ -213,7 +213,7 @@ Public Class Form1
                 Next
             End If
         Else
-            MsgBox("teeworlds_srv.exeが見つかりません。", 0 + MsgBoxStyle.OkOnly, "エラー")
+            MsgBox("teeworlds_srv.exeが見つかりません。", MsgBoxStyle.OkOnly, "エラー")
 
             Dim frm As New Dialog_FirstRun
 
@@ -349,7 +349,7 @@ Public Class Form1
             ' The config is closed by the end of Using before the server starts.
             Process.Start(TextBoxTeeFolder.Text & "\teeworlds_srv.exe")
         Else
-            MsgBox("teeworlds_srv.exeが見つかりません。", 0 + MsgBoxStyle.OkOnly, "エラー")
+            MsgBox("teeworlds_srv.exeが見つかりません。", MsgBoxStyle.OkOnly, "エラー")
 
             Dim frm As New Dialog_FirstRun
 
